@@ -928,7 +928,7 @@ Public Class SyreRioManager
         m_LogEntries.Add(New LogEntry(eType, Date.Now, sMsg))
 
         'Write to log file
-        m_Log.Log(eType, sMsg)
+        m_Log.WriteToTextLog(eType, sMsg)
 
         'Raise Log Event
         RaiseEvent LogEvent(eType, sMsg)
