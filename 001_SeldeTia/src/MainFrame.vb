@@ -43,6 +43,7 @@ Public Class MainFrame
         Me.ShowInTaskbar = False
         niMain.Visible = True
         Me.Visible = False
+        Init()
         Application.DoEvents()
 
     End Sub
@@ -61,7 +62,7 @@ Public Class MainFrame
             End Try
         End If
         Me.Text = m_Mgr.AppSettings.MainFormTitle
-        Init()
+        If m_HomeCtl Is Nothing Then Init()
     End Sub
 
     Private Sub Init()
@@ -291,7 +292,7 @@ Public Class MainFrame
                 m_LastCheckTime = m_LastCheckTime.AddMinutes(10)
             Loop While (m_LastCheckTime.AddMinutes(20) <= DateTime.Now)
         End If
-        If (m_Mgr.Settings.LastVerCheckDT.AddDays(m_Mgr.Settings.VerCheckInterval) <= DateTime.Now) Then
+        If (m_Mgr.Settings.AutoVerCheck AndAlso m_Mgr.Settings.LastVerCheckDT.AddDays(m_Mgr.Settings.VerCheckInterval) <= DateTime.Now) Then
             sNewVerUrl = ""
             If (m_Mgr.CheckForNewVersion(sNewVerUrl)) Then
                 bChanged = (MsgBox("A newer version of this application is available.  Would you like to download and install this new version now?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "SyreRio Updater") = MsgBoxResult.Yes)
@@ -337,13 +338,14 @@ Public Class MainFrame
     End Sub
 
     Private Sub m_Mgr_IPChangeDetected(ByVal sOldIP As String, ByVal sNewIP As String) Handles m_Mgr.IPChangeDetected
-
+        IPChanged(sOldIP, sNewIP)
     End Sub
 
     Private Sub IPChanged(ByVal sOldIP As String, ByVal sNewIP As String)
         If (Me.InvokeRequired) Then
             Me.Invoke(New IPChangedCallback(AddressOf IPChanged), _
             New Object() {sOldIP, sNewIP})
+            Return
         End If
 
         m_HomeCtl.IPChanged(sOldIP, sNewIP)
@@ -376,7 +378,7 @@ Public Class MainFrame
 
         If (m_Mgr.Settings.UseProxy) Then
             If (m_Mgr.Settings.ProxyHost <> "DEFAULTPROXY") Then
-                proxy = New WebProxy(m_Mgr.Settings.ProxyHost, True)
+                proxy = New WebProxy(m_Mgr.Settings.ProxyHost & ":" & m_Mgr.Settings.ProxyPort, True)
 
                 ' Set credentials if required.
                 If (m_Mgr.Settings.ProxyUsername.Length > 0) Then
