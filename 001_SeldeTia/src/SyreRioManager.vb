@@ -835,8 +835,7 @@ Public Class SyreRioManager
                 End Select
 
                 Log(LogEntryType.Error, hi.Hostname & " update error: " & hi.StatusMsg)
-                ' On this path sErr is left as passed in, so UpdateFailed receives an empty
-                ' message. The reason is in hi.StatusMsg.
+                sErr = hi.Hostname & ": " & hi.StatusMsg
                 Return False
             End If
 
@@ -901,9 +900,9 @@ Public Class SyreRioManager
         End If
     End Function
     ''' <summary>
-    ''' LogLevel 0 or below turns off all logging, and level 1 drops only warnings. LogEvent is
-    ''' raised on the calling thread, which may be a worker thread, so handlers that touch controls
-    ''' must marshal.
+    ''' LogLevel 0 or below turns off all logging, and level 1 (significant events only) drops the
+    ''' verbose trace entries. LogEvent is raised on the calling thread, which may be a worker
+    ''' thread, so handlers that touch controls must marshal.
     ''' </summary>
     Private Sub Log(ByVal eType As LogEntryType, ByVal sMsg As String)
         'Return if not logging is set
@@ -920,7 +919,7 @@ Public Class SyreRioManager
         End If
 
         'Check warning level
-        If eType = LogEntryType.Warning Then
+        If eType = LogEntryType.InfoVerbose Then
             If Me.Settings.LogLevel = 1 Then Exit Sub
         End If
 
