@@ -5,6 +5,11 @@ Public Class frmDiag
 
     Private m_MF As MainFrame
 
+    ' The enums carry two names for each value, so the report names them itself.
+    Private Shared ReadOnly SystemNames() As String = {"Dynamic DNS", "Static DNS", "Custom DNS"}
+    Private Shared ReadOnly StatusNames() As String = {"OK", "Warning", "Error"}
+    Private Shared ReadOnly EntryNames() As String = {"Info", "Verbose", "Warning", "Error"}
+
     Public Sub New(ByVal mf As MainFrame)
 
         ' This call is required by the Windows Form Designer.
@@ -40,7 +45,7 @@ Public Class frmDiag
         sb.AppendLine()
         sb.AppendLine("Hosts:")
         For Each hi As HostInfo In mgr.Settings.Hosts
-            sb.AppendLine("  " & hi.Hostname & " (" & hi.System.ToString & "): " & hi.Status.ToString & _
+            sb.AppendLine("  " & hi.Hostname & " (" & SystemNames(hi.System) & "): " & StatusNames(hi.Status) & _
                           IIf(hi.StatusMsg.Length > 0, " - " & hi.StatusMsg, "").ToString & _
                           ", update " & IIf(hi.UpdateEnabled, "on", "off").ToString & _
                           ", last posted " & hi.LastPostedIP & " at " & hi.LastPostedDT.ToString)
@@ -48,7 +53,7 @@ Public Class frmDiag
         sb.AppendLine()
         sb.AppendLine("Log:")
         For Each le As LogEntry In mgr.LogEntries
-            sb.AppendLine("  " & le.MsgTime.ToString & " [" & CType(le.EntryType, LogEntryType).ToString & "] " & le.Message)
+            sb.AppendLine("  " & le.MsgTime.ToString & " [" & EntryNames(le.EntryType) & "] " & le.Message)
         Next
         Return sb.ToString
     End Function
