@@ -46,17 +46,6 @@ Namespace Windows.EditControls
             End Set
         End Property
 
-        <Browsable(True), DesignerSerializationVisibility(DesignerSerializationVisibility.Visible)> _
-        Public Overrides Property Text() As String
-            Get
-                Return MyBase.Text
-            End Get
-            Set(ByVal Value As String)
-                MyBase.Text = Value
-                Invalidate()
-            End Set
-        End Property
-
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             MyBase.OnPaint(e)
             Dim sz As Size = TextRenderer.MeasureText(e.Graphics, Text, Font)

@@ -176,17 +176,10 @@ Public MustInherit Class Sandbox
     End Function
 
     ''' <summary>
-    ''' A Friend or Private member of the program's classes, by name.
+    ''' A Friend property of the program's classes, such as a designer's control, by name.
     ''' </summary>
     Protected Shared Function Member(ByVal o As Object, ByVal sName As String) As Object
-        Const flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-        Dim pi As PropertyInfo = o.GetType().GetProperty(sName, flags)
-        If pi IsNot Nothing Then Return pi.GetValue(o, Nothing)
-        Return o.GetType().GetField(sName, flags).GetValue(o)
+        Return o.GetType().GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(o, Nothing)
     End Function
-
-    Protected Shared Sub Invoke(ByVal o As Object, ByVal sMethod As String, ByVal ParamArray args() As Object)
-        o.GetType().GetMethod(sMethod, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(o, args)
-    End Sub
 
 End Class
