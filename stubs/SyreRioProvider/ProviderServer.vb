@@ -81,24 +81,19 @@ Public Class ProviderServer
         ElseIf sPath = "/text/gethostlist" OrElse sPath = "/nic/update" Then
             Dim sUser As String = Nothing
             Dim sPass As String = Nothing
-            If Not ReadBasicAuth(req, sUser, sPass) Then
+            Dim bAuth As Boolean = ReadBasicAuth(req, sUser, sPass)
+            Dim acct As Account = Nothing
+            If bAuth AndAlso (Not m_Accounts.TryGetValue(sUser, acct) OrElse acct.Password <> sPass) Then acct = Nothing
+            ' No credentials get the challenge; bad ones get it from the host list and "badauth"
+            ' from an update.
+            If Not bAuth OrElse (acct Is Nothing AndAlso sPath = "/text/gethostlist") Then
                 iStatus = 401
                 ctx.Response.AddHeader("WWW-Authenticate", "Basic realm=""SyreRio""")
                 body = Text("badauth")
+            ElseIf sPath = "/text/gethostlist" Then
+                body = Text(HostList(acct))
             Else
-                Dim acct As Account = Nothing
-                If Not m_Accounts.TryGetValue(sUser, acct) OrElse acct.Password <> sPass Then acct = Nothing
-                If sPath = "/text/gethostlist" Then
-                    If acct Is Nothing Then
-                        iStatus = 401
-                        ctx.Response.AddHeader("WWW-Authenticate", "Basic realm=""SyreRio""")
-                        body = Text("badauth")
-                    Else
-                        body = Text(HostList(acct))
-                    End If
-                Else
-                    body = Text(Update(req, acct))
-                End If
+                body = Text(Update(req, acct))
             End If
         Else
             Dim sFile As String = Path.Combine(m_WebRoot, sPath.TrimStart("/"c).Replace("/"c, Path.DirectorySeparatorChar))
