@@ -113,7 +113,8 @@ Public Class ProviderServer
     End Sub
 
     ''' <summary>
-    ''' Three lines, syrerio, statdns and custom, each the system's prefix and the host names.
+    ''' Three lines, syrerio, statdns and custom, each the system's prefix and the host names, or
+    ''' empty for a system in which the account has no host.
     ''' </summary>
     Private Function HostList(ByVal acct As Account) As String
         Dim sb As New StringBuilder
@@ -122,7 +123,8 @@ Public Class ProviderServer
             For Each h As String() In acct.Hosts
                 If h(0) = sSystem Then names.Add(h(1))
             Next
-            sb.Append(sSystem & ":" & String.Join(",", names.ToArray()) & vbLf)
+            If names.Count > 0 Then sb.Append(sSystem & ":" & String.Join(",", names.ToArray()))
+            sb.Append(vbLf)
         Next
         Return sb.ToString
     End Function

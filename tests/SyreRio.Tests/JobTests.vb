@@ -69,6 +69,23 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub LoginWithHostsInOneSystemListsOnlyThatSystemsHosts()
+        OnUI(Sub()
+                 WriteSettings(Sub(s)
+                                   s.Username = "other"
+                                   s.Password = "other123"
+                               End Sub)
+                 Dim mgr As SyreRioManager = Manager()
+
+                 Assert.True(mgr.FetchHostNames())
+
+                 Dim hi As HostInfo = Assert.Single(mgr.Settings.Hosts)
+                 Assert.Equal("other.syrerio.org", hi.Hostname)
+                 Assert.Equal(SyreRioServiceEnum.Syrerio, hi.System)
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub UpdateCyclePostsEachHostWithTheAddressCheckipReturned()
         OnUI(Sub()
                  WriteSettings(hosts:=DemoHostInfos())
