@@ -51,11 +51,17 @@ Public MustInherit Class Sandbox
 
     Public Sub Dispose() Implements IDisposable.Dispose
         OnUI(Sub()
+                 ' A worker may still be writing the log, and the log file takes one writer at a
+                 ' time, so the managers stop logging before they are stopped.
                  For Each m As SyreRioManager In m_Managers
+                     m.Settings.LogLevel = 0
                      m.StopServer()
                  Next
                  For Each f As Form In m_Forms
-                     If TypeOf f Is MainFrame Then CType(f, MainFrame).Manager.StopServer()
+                     If TypeOf f Is MainFrame Then
+                         CType(f, MainFrame).Manager.Settings.LogLevel = 0
+                         CType(f, MainFrame).Manager.StopServer()
+                     End If
                      f.Dispose()
                  Next
                  ' The check loop sees a stop on its next pass, a second later; what the workers
