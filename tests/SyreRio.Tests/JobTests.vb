@@ -156,6 +156,8 @@ Public Class JobTests
         OnUI(Sub()
                  WriteSettings(hosts:=DemoHostInfos())
                  Dim mf As MainFrame = Track(New MainFrame)
+                 ' The first check and update log from the workers; the save below logs too, after them.
+                 Assert.True(WaitFor(Function() SavedSettings().LastUpdatedIP = "127.0.0.1"))
                  mf.LoadOptions()
                  Dim opts As ucOptions = ScreenOf(Of ucOptions)(mf)
 
@@ -206,7 +208,8 @@ Public Class JobTests
                                    s.CustomDetectPassword = "customsecret"
                                End Sub, {Host(DemoHosts(0))})
                  Dim mf As MainFrame = Track(New MainFrame)
-                 Assert.True(WaitFor(Function() mf.Manager.Settings.Hosts(0).LastPostedIP = "127.0.0.1"))
+                 ' Saved once the update run is over, so its log entries are all in.
+                 Assert.True(WaitFor(Function() SavedSettings().LastUpdatedIP = "127.0.0.1"))
 
                  Dim f As frmDiag = Track(New frmDiag(mf))
                  f.Show()
