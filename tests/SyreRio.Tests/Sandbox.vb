@@ -53,15 +53,11 @@ Public MustInherit Class Sandbox
         OnUI(Sub()
                  ' A worker may still be writing the log, and the log file takes one writer at a
                  ' time, so the managers stop logging before they are stopped.
-                 For Each m As SyreRioManager In m_Managers
+                 For Each m As SyreRioManager In m_Managers.Concat(m_Forms.OfType(Of MainFrame).Select(Function(mf) mf.Manager))
                      m.Settings.LogLevel = 0
                      m.StopServer()
                  Next
                  For Each f As Form In m_Forms
-                     If TypeOf f Is MainFrame Then
-                         CType(f, MainFrame).Manager.Settings.LogLevel = 0
-                         CType(f, MainFrame).Manager.StopServer()
-                     End If
                      f.Dispose()
                  Next
                  ' The check loop sees a stop on its next pass, a second later; what the workers
