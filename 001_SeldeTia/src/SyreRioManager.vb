@@ -67,10 +67,9 @@ Public Class SyreRioManager
 
         Call Me.Log(LogEntryType.InfoVerbose, "App Settings File: " & sAppSettingsFile)
 
-        ' Errors are swallowed. If reading fails, m_AppSettings stays Nothing, and
-        ' CheckForNewVersion reads it.
+        ' Errors are swallowed. If reading fails, the file is closed and the defaults are used.
+        Dim fWriter As FileStream = Nothing
         Try
-            Dim fWriter As FileStream
             Dim xs As New XmlSerializer(GetType(AppSettings))
 
             If File.Exists(sAppSettingsFile) Then
@@ -93,6 +92,8 @@ Public Class SyreRioManager
             fWriter.Close()
             Call Me.Log(LogEntryType.Info, "App Settings loaded from " & sAppSettingsFile)
         Catch ex As Exception
+            If fWriter IsNot Nothing Then fWriter.Close()
+            If m_AppSettings Is Nothing Then m_AppSettings = New AppSettings
         End Try
 
         'Create Background Workers
@@ -109,10 +110,10 @@ Public Class SyreRioManager
 
         sSettingsFile = Path.Combine(sSettingsFile, "SyreRioUpdater\" & m_SettingsFileName)
 
-        ' Errors are swallowed. If reading fails, m_Settings keeps its previous value, which is
-        ' Nothing on first load.
+        ' Errors are swallowed. If reading fails, the file is closed and m_Settings keeps its
+        ' previous value, or the defaults on first load.
+        Dim fWriter As FileStream = Nothing
         Try
-            Dim fWriter As FileStream
             Dim xs As New XmlSerializer(GetType(Settings))
 
 
@@ -135,6 +136,8 @@ Public Class SyreRioManager
 
             Call Me.Log(LogEntryType.Info, "Settings loaded from " & sSettingsFile)
         Catch ex As Exception
+            If fWriter IsNot Nothing Then fWriter.Close()
+            If m_Settings Is Nothing Then m_Settings = New Settings
         End Try
 
     End Sub

@@ -162,6 +162,25 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub UnreadableSettingsFilesLeaveTheDefaults()
+        Dim sAppFile As String = Path.Combine(Path.GetDirectoryName(GetType(SyreRioManager).Assembly.Location), "SyreRioAppConfig.xml")
+        Dim sKept As String = If(File.Exists(sAppFile), File.ReadAllText(sAppFile), Nothing)
+        Try
+            OnUI(Sub()
+                     ' An empty file, as a save cut short leaves it.
+                     WriteSettings()
+                     File.WriteAllText(sAppFile, "")
+                     Assert.Equal("SyreRio Updater", Manager().AppSettings.MainFormTitle)
+
+                     File.WriteAllText(Path.Combine(DataDir, "SyreRioConfig.xml"), "")
+                     Assert.Equal("", Manager().Settings.Username)
+                 End Sub)
+        Finally
+            If sKept Is Nothing Then File.Delete(sAppFile) Else File.WriteAllText(sAppFile, sKept)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub RefusedLoginKeepsTheHostsAndSaysWhy()
         OnUI(Sub()
                  WriteSettings(Sub(s) s.Password = "wrong", {Host(HomeHost)})
