@@ -262,6 +262,28 @@ Public Class RuleTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub StartRightAfterAStopKeepsChecking()
+        OnUI(Sub()
+                 Dim sPage As String = Path.Combine(WebRoot, "ip.html")
+                 File.WriteAllText(sPage, "WAN 203.0.113.5")
+                 WriteSettings(Sub(s)
+                                   s.IPDetectMethod = IPDetectionMethodEnum.Custom
+                                   s.CustomDetectURL = "http://router.example.net/ip.html"
+                               End Sub, {Host(HomeHost)})
+                 Dim mgr As SyreRioManager = Manager()
+                 mgr.StartServer()
+                 Assert.True(WaitFor(Function() mgr.CurrentIP = "203.0.113.5"))
+
+                 ' The check loop is still ending when the start comes.
+                 mgr.StopServer()
+                 mgr.StartServer()
+                 File.WriteAllText(sPage, "WAN 203.0.113.9")
+                 mgr.Settings.LastIPCheckDT = Date.Now.AddMinutes(-20)
+                 Assert.True(WaitFor(Function() mgr.CurrentIP = "203.0.113.9"))
+             End Sub)
+    End Sub
+
     <Theory>
     <InlineData(False)>
     <InlineData(True)>
