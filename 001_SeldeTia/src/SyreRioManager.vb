@@ -239,7 +239,7 @@ Public Class SyreRioManager
 
                     ' Moves LastIPCheckDT forward in 10-minute steps so checks stay on a fixed
                     ' grid and don't drift by the time each pass takes. Example: last check 9:00,
-                    ' pass runs at 9:10; one step gives 9:10, and 9:30 is after now, so the loop
+                    ' pass runs at 9:10; one step gives 9:10, and 9:20 is after now, so the loop
                     ' stops and the next check is due at 9:20. The step happens whether or not
                     ' detection succeeded, so a failed check waits for the next slot. The new time
                     ' stays in memory until a later SaveSettings.
@@ -250,7 +250,7 @@ Public Class SyreRioManager
                             m_Settings.LastIPCheckDT = Date.Now.AddMinutes(-10)
                         End If
                         m_Settings.LastIPCheckDT = m_Settings.LastIPCheckDT.AddMinutes(10)
-                    Loop Until (m_Settings.LastIPCheckDT.AddMinutes(20) > Date.Now)
+                    Loop Until (m_Settings.LastIPCheckDT.AddMinutes(10) > Date.Now)
                 End If
 
             End If
