@@ -417,7 +417,7 @@ Public Class SyreRioManager
 
             ' A private-looking prefix means the public address has to come from a web check (0).
             ' Otherwise the local address is taken to be public and read from the adapter (1).
-            If sIP.StartsWith("10.") Or sIP.StartsWith("172.16.") Or sIP.StartsWith("192.168.") Then
+            If sIP.StartsWith("10.") Or Regex.IsMatch(sIP, "^172\.(1[6-9]|2[0-9]|3[01])\.") Or sIP.StartsWith("192.168.") Then
                 Me.Log(LogEntryType.InfoVerbose, "Known range, setting to auto-detect.")
                 m_Settings.IPDetectMethod = 0
                 Call SaveSettings()
