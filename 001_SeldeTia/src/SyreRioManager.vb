@@ -370,10 +370,11 @@ Public Class SyreRioManager
             'Parse version info
             Call Me.Log(LogEntryType.InfoVerbose, "CheckForNewVer - Result: " & sHTML)
 
-            ' The body must be "<build> <info URL>". A non-numeric build or a missing second part
-            ' raises here, and nothing catches it in this method.
+            ' The body must be "<build> <info URL>". Any other reply, such as an error page, counts
+            ' as no new version.
             Dim sTmp() As String = sHTML.Split(New Char() {" "c})
-            Dim iBuild As Integer = sTmp(0)
+            Dim iBuild As Integer
+            If sTmp.Length < 2 OrElse Not Integer.TryParse(sTmp(0), iBuild) Then Return False
             Dim sInfo As String = sTmp(1)
 
             'Clean up the URL from the server

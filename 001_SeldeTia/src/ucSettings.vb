@@ -57,7 +57,11 @@ Public Class ucSettings
         ' location to the msi update
         Dim parts() As String = status.Split(" "c)
 
-        Dim versionNumber As Integer = CInt(parts(0))
+        Dim versionNumber As Integer
+        If parts.Length < 2 OrElse Not Integer.TryParse(parts(0), versionNumber) Then
+            MsgBox("The version file could not be read: " & status, MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         Dim msiLocation As String = parts(1)
 
         'Get the current build number

@@ -196,6 +196,10 @@ Public Class JobTests
                  sURL = ""
                  Assert.False(mgr.CheckForNewVersion(sURL))
                  Assert.Equal("", sURL)
+
+                 ' An error page in place of the version file is no new version.
+                 File.WriteAllText(sVersionFile, "<html>Service Unavailable</html>")
+                 Assert.False(mgr.CheckForNewVersion(sURL))
              End Sub)
     End Sub
 
