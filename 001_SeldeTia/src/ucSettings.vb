@@ -71,8 +71,14 @@ Public Class ucSettings
                       "the new version now?", _
                       MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 
-                'Launch the msi
-                Process.Start(msiLocation)
+                'Launch the msi, only from a web address
+                Dim msiUri As Uri = Nothing
+                If Uri.TryCreate(msiLocation, UriKind.Absolute, msiUri) AndAlso _
+                   (msiUri.Scheme = Uri.UriSchemeHttp OrElse msiUri.Scheme = Uri.UriSchemeHttps) Then
+                    Process.Start(msiUri.AbsoluteUri)
+                Else
+                    MsgBox("The update location is not a web address: " & msiLocation, MsgBoxStyle.Exclamation)
+                End If
             End If
         Else
             'There are no newer updates
