@@ -87,9 +87,9 @@ Public Class ucLog
             End If
             For Each sLine As String In lines
                 ' Each line must hold a type digit at offset 0, a 20-character date at offsets 4
-                ' to 23, and the message from offset 27 on. A line that fails to parse exits
-                ' through the Catch, so entries read before it stay in m_Entries but the list is
-                ' not redrawn.
+                ' to 23, and the message from offset 27 on. A line that fails to parse, or a file
+                ' that can't be read, exits through the Catch, which shows the entries read before
+                ' it and the reason.
                 Dim nType As Integer = CInt(sLine.Substring(0, 1))
                 Dim dMsgTime As Date = Date.Parse(sLine.Substring(4, 20))
                 Dim sMsg As String = sLine.Substring(27)
@@ -100,7 +100,8 @@ Public Class ucLog
 
             LoadData()
         Catch ex As Exception
-
+            LoadData()
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub

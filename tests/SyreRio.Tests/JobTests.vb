@@ -148,6 +148,11 @@ Public Class JobTests
                  Dim err As ListViewItem = rows.Single(Function(r) r.SubItems(2).Text.StartsWith("Error retrieving hostnames: "))
                  Assert.Equal(Drawing.Color.Red, err.BackColor)
                  Assert.Contains(rows, Function(r) r.SubItems(2).Text.StartsWith("Settings loaded from "))
+
+                 ' A log that can't be read empties the view and says why.
+                 File.Delete(Path.Combine(DataDir, "Log.txt"))
+                 Assert.Equal(1, DialogsClosed(Sub() Find(Of Button)(log, "cmdRefresh").PerformClick()))
+                 Assert.Empty(Find(Of ListView)(log, "lvwMain").Items)
              End Sub)
     End Sub
 

@@ -169,6 +169,27 @@ Public MustInherit Class Sandbox
         Return cond()
     End Function
 
+    ''' <summary>
+    ''' Runs the body and closes each dialog or message box that it opens; returns how many it did.
+    ''' </summary>
+    Protected Shared Function DialogsClosed(ByVal body As Action) As Integer
+        Dim closed As New List(Of Form)
+        Dim t As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(d) d.Modal AndAlso Not closed.Contains(d)).ToArray()
+                                   closed.Add(f)
+                                   f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            body()
+        Finally
+            t.Dispose()
+        End Try
+        Return closed.Count
+    End Function
+
     Protected Shared Function Find(Of T As Control)(ByVal root As Control, ByVal sName As String) As T
         Return CType(root.Controls.Find(sName, True)(0), T)
     End Function
