@@ -135,11 +135,12 @@ Public Class ucOptions
                 cmdSvcStop.Enabled = False
             End If
 
-            Dim regkey As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+            Dim regkey As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
             If regkey.GetValue("SyreRio Updater", "") <> "" Then
             Else
 
             End If
+            regkey.Close()
         End With
 
     End Sub
@@ -180,9 +181,10 @@ Public Class ucOptions
                 Catch ex As Exception
                 End Try
             End If
+            regkey.Close()
 
-            ' Exceptions from the service steps are dropped; only a False result from install or
-            ' uninstall is reported.
+            ' A False result from install or uninstall and an exception from any service step are
+            ' reported.
             Try
                 Dim sMgr As New ServiceManager
                 If cboAutoStartMode.SelectedIndex = 2 Then
@@ -203,7 +205,7 @@ Public Class ucOptions
                     End If
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             End Try
 
         End With
