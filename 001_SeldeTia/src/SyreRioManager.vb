@@ -927,17 +927,22 @@ Public Class SyreRioManager
             If Me.Settings.LogLevel = 1 Then Exit Sub
         End If
 
-        'Log Message to history
-        m_LogEntries.Add(New LogEntry(eType, Date.Now, sMsg))
+        ' The workers and the UI thread log at once; the history and the file take one at a time.
+        SyncLock m_LogEntries
+            'Log Message to history
+            m_LogEntries.Add(New LogEntry(eType, Date.Now, sMsg))
 
-        'Write to log file
-        m_Log.WriteToTextLog(eType, sMsg)
+            'Write to log file
+            m_Log.WriteToTextLog(eType, sMsg)
+        End SyncLock
 
         'Raise Log Event
         RaiseEvent LogEvent(eType, sMsg)
     End Sub
     Public Sub ClearLog()
-        m_LogEntries.Clear()
+        SyncLock m_LogEntries
+            m_LogEntries.Clear()
+        End SyncLock
     End Sub
 
     '-----------------------------------------------------------------------------------------------
