@@ -130,7 +130,8 @@ Public Class Log
             logFile.Close()
         Catch ex
             ' Specific error processing here.
-            ' Otherwise, just rethrow.
+            ' Otherwise, close the file and rethrow.
+            logFile.Close()
             Err.Raise(Err.Number, Nothing, ex.Message)
         End Try
     End Sub
@@ -155,6 +156,8 @@ Public Class Log
             Return (True)
         Catch
             Return (False)
+        Finally
+            appLog.Dispose()
         End Try
     End Function
 

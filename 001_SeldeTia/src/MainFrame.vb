@@ -396,6 +396,7 @@ Public Class MainFrame
             Process.Start("msiexec.exe", "/i """ & Application.StartupPath & "\temp.msi""")
             System.Windows.Forms.Application.Exit()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 

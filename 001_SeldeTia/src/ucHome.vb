@@ -245,6 +245,7 @@ Public Class ucHome
                         RefreshData()
                     End If
                 End If
+                fh.Dispose()
 
                 Exit For
 
@@ -288,6 +289,7 @@ Public Class ucHome
             RefreshData()
 
         End If
+        fl.Dispose()
 
     End Sub
 
