@@ -145,7 +145,7 @@ Public Class SyreRioManager
         If m_Running = False Then
             Call Me.Log(LogEntryType.InfoVerbose, "Starting Server")
             m_Running = True
-            ' A worker that is still ending after a stop starts again in RunWorkerCompleted.
+            ' A loop that is still ending after a stop starts again in RunWorkerCompleted.
             If Not m_CheckIPWorker.IsBusy Then m_CheckIPWorker.RunWorkerAsync()
         End If
     End Sub
@@ -272,7 +272,7 @@ Public Class SyreRioManager
     End Sub
 
     Private Sub m_CheckIPWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles m_CheckIPWorker.RunWorkerCompleted
-        If m_Running Then m_CheckIPWorker.RunWorkerAsync()
+        If m_Running AndAlso e.Error Is Nothing Then m_CheckIPWorker.RunWorkerAsync()
     End Sub
 
     '-----------------------------------------------------------------------------------------------
