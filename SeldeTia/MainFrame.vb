@@ -271,7 +271,7 @@ Public Class MainFrame
                         Me.niMain.Icon = My.Resources.warning
                         niMain.ShowBalloonTip(5000, m_Mgr.AppSettings.SvcNameShort & " Updater Warning", "One or more warnings were issued while updating." & vbNewLine & "Click here for more information...", ToolTipIcon.Warning)
                         m_BalloonMode = 0
-                    Case HostStatusEnum.Failed
+                    Case HostStatusEnum.Error
                         m_HomeCtl.TableLayoutPanel1.RowStyles(1).SizeType = SizeType.Percent
                         m_HomeCtl.TableLayoutPanel1.RowStyles(1).Height = 50
                         m_HomeCtl.picStatus.Image = My.Resources.error32

@@ -5,7 +5,7 @@ Public Class frmDiag
 
     Private m_MF As MainFrame
 
-    ' The enums carry two names for each value, so the report names them itself.
+    ' The report's words for each service, host status and kind of log entry.
     Private Shared ReadOnly SystemNames() As String = {"Dynamic DNS", "Static DNS", "Custom DNS"}
     Private Shared ReadOnly StatusNames() As String = {"OK", "Warning", "Error"}
     Private Shared ReadOnly EntryNames() As String = {"Info", "Verbose", "Warning", "Error"}

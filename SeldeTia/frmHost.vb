@@ -22,11 +22,11 @@ Public Class frmHost
         txtStatus.Text = m_Host.StatusMsg
         ' Any other status keeps the warning icon set in the designer.
         Select Case m_Host.Status
-            Case HostStatusEnum.NO_CHANGE_NEEDED
+            Case HostStatusEnum.OK
                 Me.PictureBox1.Image = My.Resources.check32
-            Case HostStatusEnum.UPDATE_NEEDED
+            Case HostStatusEnum.Warning
                 PictureBox1.Image = My.Resources.warning32
-            Case HostStatusEnum.UPDATE_ERROR
+            Case HostStatusEnum.Error
                 PictureBox1.Image = My.Resources.error32
         End Select
 

@@ -87,14 +87,14 @@ Public Class ucHome
                 End If
 
                 Select Case hi.System
-                    Case SyreRioServiceEnum.SyreRio_DynamicDNS
+                    Case SyreRioServiceEnum.Syrerio
                         ' Group indexes follow the designer order: 0 Dynamic DNS, 1 Static DNS, 2
                         ' Custom DNS. Reordering the designer groups changes which group each
                         ' service lands in. Any other service value leaves the group as it was.
                         lvi.Group = lvwMain.Groups(0)
-                    Case SyreRioServiceEnum.SyreRio_StaticDNS
+                    Case SyreRioServiceEnum.Static
                         lvi.Group = lvwMain.Groups(1)
-                    Case SyreRioServiceEnum.SyreRio_CustomDNS
+                    Case SyreRioServiceEnum.Custom
                         lvi.Group = lvwMain.Groups(2)
                 End Select
 

@@ -119,13 +119,13 @@ Public Class ucLog
 
             ' Types not listed keep the default colours.
             Select Case le.EntryType
-                Case LogEntryType.ltInformation
+                Case LogEntryType.Info
                     lvi.BackColor = Color.White
-                Case LogEntryType.ltProgress
+                Case LogEntryType.InfoVerbose
                     lvi.BackColor = Color.WhiteSmoke
-                Case LogEntryType.ltWarning
+                Case LogEntryType.Warning
                     lvi.BackColor = Color.Yellow
-                Case LogEntryType.ltError
+                Case LogEntryType.Error
                     lvi.BackColor = Color.Red
                     lvi.ForeColor = Color.White
             End Select
@@ -150,13 +150,13 @@ Public Class ucLog
         lvi.SubItems.Add(sMsg)
 
         Select Case eType
-            Case LogEntryType.ltInformation
+            Case LogEntryType.Info
                 lvi.BackColor = Color.White
-            Case LogEntryType.ltProgress
+            Case LogEntryType.InfoVerbose
                 lvi.BackColor = Color.WhiteSmoke
-            Case LogEntryType.ltWarning
+            Case LogEntryType.Warning
                 lvi.BackColor = Color.Yellow
-            Case LogEntryType.ltError
+            Case LogEntryType.Error
                 lvi.BackColor = Color.Red
                 lvi.ForeColor = Color.White
         End Select
