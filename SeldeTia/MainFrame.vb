@@ -284,12 +284,12 @@ Public Class MainFrame
         End If
 
         ' need to check manually to see if update is due.
-        If (m_LastCheckTime.AddMinutes(10) < DateTime.Now) Then
+        If (m_LastCheckTime.AddMinutes(Settings.UpdateInterval) < DateTime.Now) Then
             Do
                 If (m_LastCheckTime = CDate("1/1/1900")) Then
-                    m_LastCheckTime = DateTime.Now.AddMinutes(-10)
+                    m_LastCheckTime = DateTime.Now.AddMinutes(-Settings.UpdateInterval)
                 End If
-                m_LastCheckTime = m_LastCheckTime.AddMinutes(10)
+                m_LastCheckTime = m_LastCheckTime.AddMinutes(Settings.UpdateInterval)
             Loop While (m_LastCheckTime.AddMinutes(20) <= DateTime.Now)
         End If
         If (m_Mgr.Settings.AutoVerCheck AndAlso m_Mgr.Settings.LastVerCheckDT.AddDays(m_Mgr.Settings.VerCheckInterval) <= DateTime.Now) Then
@@ -330,7 +330,7 @@ Public Class MainFrame
         sPath = Path.Combine(sPath, "SyreRioUpdater\SyreRioConfig.xml")
 
         ' fix the next update time
-        m_Mgr.Settings.LastIPCheckDT = m_Mgr.Settings.LastIPCheckDT.AddMinutes(-10)
+        m_Mgr.Settings.LastIPCheckDT = m_Mgr.Settings.LastIPCheckDT.AddMinutes(-Settings.UpdateInterval)
         m_Mgr.SaveSettings()
         If (bIgnore) Then
             m_FileTime = File.GetLastWriteTime(sPath)

@@ -192,14 +192,14 @@ Public Class SyreRioManager
             'Check for valid last check date/time
             If m_Settings.LastIPCheckDT > Date.Now Then
                 ' A stored check time in the future (clock set back, or an edited file) would
-                ' block every check until the clock caught up. Now minus 10 makes the next
-                ' comparison fire at once.
-                m_Settings.LastIPCheckDT = Date.Now.AddMinutes(-10)
+                ' block every check until the clock caught up. Now minus one interval makes the
+                ' next comparison fire at once.
+                m_Settings.LastIPCheckDT = Date.Now.AddMinutes(-Settings.UpdateInterval)
                 Call SaveSettings()
             End If
 
             'See if it's time to check the IP Address
-            If (m_Settings.LastIPCheckDT.AddMinutes(10) <= Date.Now) Then
+            If (m_Settings.LastIPCheckDT.AddMinutes(Settings.UpdateInterval) <= Date.Now) Then
                 'Is this instance responsible for performing the IP check or should the service handle this (if running)
                 If Me.IsResponsible Then
                     'I am taking responsibility for checking the IP address
@@ -244,13 +244,13 @@ Public Class SyreRioManager
                     ' detection succeeded, so a failed check waits for the next slot. The new time
                     ' stays in memory until a later SaveSettings.
                     Do
-                        ' 1/1/1900 is treated as never checked: the grid restarts at now minus 10,
-                        ' so the first step lands on now.
+                        ' 1/1/1900 is treated as never checked: the grid restarts at now minus one
+                        ' interval, so the first step lands on now.
                         If m_Settings.LastIPCheckDT = CDate("1/1/1900") Then
-                            m_Settings.LastIPCheckDT = Date.Now.AddMinutes(-10)
+                            m_Settings.LastIPCheckDT = Date.Now.AddMinutes(-Settings.UpdateInterval)
                         End If
-                        m_Settings.LastIPCheckDT = m_Settings.LastIPCheckDT.AddMinutes(10)
-                    Loop Until (m_Settings.LastIPCheckDT.AddMinutes(10) > Date.Now)
+                        m_Settings.LastIPCheckDT = m_Settings.LastIPCheckDT.AddMinutes(Settings.UpdateInterval)
+                    Loop Until (m_Settings.LastIPCheckDT.AddMinutes(Settings.UpdateInterval) > Date.Now)
                 End If
 
             End If
@@ -416,15 +416,15 @@ Public Class SyreRioManager
             Dim sIP As String = System.Net.Dns.GetHostAddresses(System.Net.Dns.GetHostName())(0).ToString
             Me.Log(LogEntryType.InfoVerbose, "IP = " & sIP)
 
-            ' A private-looking prefix means the public address has to come from a web check (0).
-            ' Otherwise the local address is taken to be public and read from the adapter (1).
+            ' A private-looking prefix means the public address has to come from a web check.
+            ' Otherwise the local address is taken to be public and read from the adapter.
             If sIP.StartsWith("10.") Or Regex.IsMatch(sIP, "^172\.(1[6-9]|2[0-9]|3[01])\.") Or sIP.StartsWith("192.168.") Then
                 Me.Log(LogEntryType.InfoVerbose, "Known range, setting to auto-detect.")
-                m_Settings.IPDetectMethod = 0
+                m_Settings.IPDetectMethod = IPDetectionMethodEnum.WebDetect
                 Call SaveSettings()
             Else
                 Me.Log(LogEntryType.InfoVerbose, "NOT a Known range, setting to interface.")
-                m_Settings.IPDetectMethod = 1
+                m_Settings.IPDetectMethod = IPDetectionMethodEnum.Direct
                 Call SaveSettings()
             End If
 
@@ -432,11 +432,10 @@ Public Class SyreRioManager
 
         'Detect the current IP
         Select Case Me.Settings.IPDetectMethod
-            ' 0 = web check, 1 = network adapter, 2 = user URL. Any other value matches no case,
-            ' and the function returns False.
-            Case 0 'Automatic
+            ' Any other value matches no case, and the function returns False.
+            Case IPDetectionMethodEnum.WebDetect
                 GetCurrentIP = GetCurrentIP_Auto(sNewIP)
-            Case 1 'Specific NIC
+            Case IPDetectionMethodEnum.Direct
                 GetCurrentIP = GetCurrentIP_Inteface(sNewIP)
                 ' This fallback only fires while m_CurrentIP is still empty, because a failed
                 ' interface or custom lookup leaves the ByRef value unchanged. Once any address is
@@ -445,7 +444,7 @@ Public Class SyreRioManager
                     Me.Log(LogEntryType.Error, "IP not returned -- Switching to Auto-Detection")
                     GetCurrentIP = GetCurrentIP_Auto(sNewIP)
                 End If
-            Case 2
+            Case IPDetectionMethodEnum.Custom
                 GetCurrentIP = GetCurrentIP_CustomWeb(sNewIP)
                 If sNewIP = "" Then
                     Me.Log(LogEntryType.Error, "IP not returned -- Switching to Auto-Detection")
@@ -696,12 +695,12 @@ Public Class SyreRioManager
 
 
             'Set Last Check Date/Time to 10 min before now so it fires next the service checks the IP
-            m_Settings.LastIPCheckDT = Date.Now.AddMinutes(-10)
+            m_Settings.LastIPCheckDT = Date.Now.AddMinutes(-Settings.UpdateInterval)
 
             'Set LastUpdateDT & LastUpdateIP to null so it will do an update
             m_Settings.LastUpdatedDT = CDate("1/1/1900")
-            ' Now minus 10 makes the check loop fire on its next pass. The 1900 date and empty IP
-            ' clear the record of the last update.
+            ' Now minus one interval makes the check loop fire on its next pass. The 1900 date and
+            ' empty IP clear the record of the last update.
             m_Settings.LastUpdatedIP = ""
 
             'Log Info

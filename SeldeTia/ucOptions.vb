@@ -169,7 +169,7 @@ Public Class ucOptions
             Path = IO.Path.Combine(Path, "SyreRioUpdaterSvc.exe")
 
             Dim regkey As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
-            If cboAutoStartMode.SelectedIndex = 1 Then
+            If cboAutoStartMode.SelectedIndex = StartupModeEnum.WithWindows Then
                 ' The path is quoted so spaces survive, e.g. "C:\Program
                 ' Files\App\SyreRioUpdaterSvc.exe" -trayicon.
                 regkey.SetValue("SyreRio Updater", """" & Path & """ -trayicon")
@@ -187,7 +187,7 @@ Public Class ucOptions
             ' reported.
             Try
                 Dim sMgr As New ServiceManager
-                If cboAutoStartMode.SelectedIndex = 2 Then
+                If cboAutoStartMode.SelectedIndex = StartupModeEnum.AsService Then
                     If Not sMgr.IsServiceInstalled("SyreRioUpdaterSvc") Then
                         If Not sMgr.InstallService(Path, "SyreRioUpdaterSvc", "Dynamic DNS Updater Service") Then
                             MsgBox("Installation of Dynamic DNS Updater Service failed due to an invalid service state. Please restart this application.", MsgBoxStyle.Exclamation)
@@ -226,14 +226,14 @@ Public Class ucOptions
 
     Private Sub cmdOptions_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOptions.Click
         Select Case cboMethod.SelectedIndex
-            Case 0
-            Case 1
+            Case IPDetectionMethodEnum.WebDetect
+            Case IPDetectionMethodEnum.Direct
                 Dim f As New frmInterface
                 f.MACAddress = m_MF.Manager.Settings.CustomMACAddress
                 If f.ShowDialog = Windows.Forms.DialogResult.OK Then
                     m_MF.Manager.Settings.CustomMACAddress = f.MACAddress
                 End If
-            Case 2
+            Case IPDetectionMethodEnum.Custom
                 Dim f As New frmIPCheck
                 f.URL = m_MF.Manager.Settings.CustomDetectURL
                 f.Pos = m_MF.Manager.Settings.CustomDetectPos
@@ -332,7 +332,7 @@ Public Class ucOptions
     Private Sub cboAutoStartMode_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboAutoStartMode.SelectedIndexChanged
         If m_Loading Then Exit Sub
         SaveSettings()
-        If cboAutoStartMode.SelectedIndex = 2 Then
+        If cboAutoStartMode.SelectedIndex = StartupModeEnum.AsService Then
             Dim sMgr As New ServiceManager
             Dim bRunning As Boolean = sMgr.IsServiceRunning("SyreRioUpdaterSvc")
             cmdSvcStart.Enabled = Not bRunning
