@@ -579,7 +579,7 @@ Public Class SyreRioManager
         Dim sURL As String
         Dim oHH As HttpHelper
         Dim sHTML As String
-        Dim sTmp As String, sErr() As String
+        Dim sTmp As String, sLines() As String
         Dim oHostList As ArrayList
 
         'Set URL to fetch
@@ -609,8 +609,8 @@ Public Class SyreRioManager
             Dim bFound As Boolean = False
 
             'Get Dynamic DNS Hosts
-            sErr = sHTML.Split(ChrW(10))
-            sTmp = sErr(0).Trim
+            sLines = sHTML.Split(ChrW(10))
+            sTmp = sLines(0).Trim
             If sTmp.Length > 0 Then
                 ' Replace removes the prefix wherever it appears in the line, not only at the
                 ' start.
@@ -641,8 +641,8 @@ Public Class SyreRioManager
             End If
 
             'Get StatDNS Hosts
-            If sErr.Length > 1 Then
-                sTmp = sErr(1).Trim
+            If sLines.Length > 1 Then
+                sTmp = sLines(1).Trim
                 If sTmp.Length > 0 Then
                     sTmp = sTmp.Replace("statdns:", "")  'Remove system identified created by users other than myself
                     For Each sHost As String In sTmp.Split(",")
@@ -666,8 +666,8 @@ Public Class SyreRioManager
             End If
 
             'Get Custom Hosts
-            If sErr.Length > 2 Then
-                sTmp = sErr(2).Trim
+            If sLines.Length > 2 Then
+                sTmp = sLines(2).Trim
                 If sTmp.Length > 0 Then
                     sTmp = sTmp.Replace("custom:", "")  'Remove system identified created by users other than myself
                     For Each sHost As String In sTmp.Split(",")

@@ -22,13 +22,13 @@ Public Class frmAbout
     End Sub
 
     Private Sub cmdUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUpdate.Click
-        Dim InstalledVersion As String = ""
+        Dim NewVersionURL As String = ""
 
-        ' InstalledVersion reaches DoUpdate only when a newer version is found and the user
+        ' NewVersionURL reaches DoUpdate only when a newer version is found and the user
         ' answers Yes.
-        If m_MF.Manager.CheckForNewVersion(InstalledVersion) Then
+        If m_MF.Manager.CheckForNewVersion(NewVersionURL) Then
             If MsgBox("A newer version of this application is available.  Would you like to download and install this new version now?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "SyreRio Updater") = MsgBoxResult.Yes Then
-                m_MF.DoUpdate(InstalledVersion)
+                m_MF.DoUpdate(NewVersionURL)
             End If
         Else
             MsgBox("You are running the most recent version of this application.", MsgBoxStyle.Information, "SyreRio Updater")

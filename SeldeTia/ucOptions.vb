@@ -117,20 +117,20 @@ Public Class ucOptions
             ' handler is called directly to match the proxy fields' enabled state to the setting.
             chkUseProxy_CheckedChanged(chkUseProxy, New System.EventArgs)
 
-            Dim m_Administrator As Boolean
+            Dim bAdministrator As Boolean
             Try
 
                 ' Determine if the user has administrative privileges.
                 AppDomain.CurrentDomain.SetPrincipalPolicy(PrincipalPolicy.WindowsPrincipal)
 
-                m_Administrator = Thread.CurrentPrincipal.IsInRole("BUILTIN\Administrators")
+                bAdministrator = Thread.CurrentPrincipal.IsInRole("BUILTIN\Administrators")
 
             Catch ex As Exception
                 ' Any failure in the check counts as not an administrator.
-                m_Administrator = False
+                bAdministrator = False
             End Try
 
-            If Not m_Administrator Then
+            If Not bAdministrator Then
                 cmdSvcStart.Enabled = False
                 cmdSvcStop.Enabled = False
             End If

@@ -44,7 +44,7 @@ Public Class ucSettings
         httpHelper.Timeout = 5
 
         'Download the version file from the server
-        Dim status As String = httpHelper.GetUrl(versionFile)
+        Dim versionText As String = httpHelper.GetUrl(versionFile)
 
         'If there is any problem downloading, show them the problem and return
         If httpHelper.IsError Then
@@ -55,11 +55,11 @@ Public Class ucSettings
         'The results should be in the form "<build number> <msi location>"
         ' The first portion is the build number, the second portion is the download
         ' location to the msi update
-        Dim parts() As String = status.Split(" "c)
+        Dim parts() As String = versionText.Split(" "c)
 
         Dim versionNumber As Integer
         If parts.Length < 2 OrElse Not Integer.TryParse(parts(0), versionNumber) Then
-            MsgBox("The version file could not be read: " & status, MsgBoxStyle.Exclamation)
+            MsgBox("The version file could not be read: " & versionText, MsgBoxStyle.Exclamation)
             Exit Sub
         End If
         Dim msiLocation As String = parts(1)
