@@ -238,8 +238,6 @@ Public Class MainFrame
         Dim status As HostStatusEnum
         Dim sLines() As String
         Dim sNewVerUrl As String
-        Dim eNewStatus As HostStatusEnum
-        Dim dtNow As DateTime
 
         tmrUI.Enabled = False
 

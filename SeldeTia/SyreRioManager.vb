@@ -55,10 +55,9 @@ Public Class SyreRioManager
 
         Call Me.Log(LogEntryType.InfoVerbose, "Initializing SyreRioManager")
 
-        Dim sAppSettingsFile As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData)
+        Dim sAppSettingsFile As String
 
-        ' App settings are read from the assembly's folder; the common-data path from the line
-        ' above is overwritten here.
+        ' App settings are read from the assembly's folder.
         sAppSettingsFile = Assembly.GetExecutingAssembly().Location
         sAppSettingsFile = System.IO.Path.GetDirectoryName(sAppSettingsFile)
 
@@ -280,20 +279,10 @@ Public Class SyreRioManager
     '-----------------------------------------------------------------------------------------------
     Private Sub m_UpdateWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles m_UpdateWorker.DoWork
         Dim worker As BackgroundWorker = CType(sender, BackgroundWorker)
-        Dim iCurrentHost As Integer
-        Dim iHostCount As Integer
-        Dim eOverallStatus As HostStatusEnum
-        Dim sWarningList As New ArrayList
 
         Me.Log(LogEntryType.InfoVerbose, "Starting Update")
 
-        'Initialize Vars
-        iHostCount = m_Settings.Hosts.Length + 1
-        iCurrentHost = 0
-        eOverallStatus = HostStatusEnum.OK
-
         For Each hi As HostInfo In m_Settings.Hosts
-            iCurrentHost += 1
             If hi.NeedsUpdate(m_CurrentIP) = True Then
                 Call Me.Log(LogEntryType.InfoVerbose, "Updating: " & hi.Hostname)
 
@@ -307,13 +296,6 @@ Public Class SyreRioManager
                     ' It carries the error text to the starting thread.
                     worker.ReportProgress(99, sError)
                     Exit Sub
-                End If
-
-                If hi.Status > eOverallStatus Then
-                    eOverallStatus = hi.Status
-                End If
-                If hi.StatusMsg.Length > 0 Then
-                    sWarningList.Add(hi.Hostname & ": " & hi.StatusMsg)
                 End If
             Else
                 Call Me.Log(LogEntryType.InfoVerbose, "Does not need an update: " & hi.Hostname)
@@ -765,7 +747,6 @@ Public Class SyreRioManager
             oHH.ProxyPassword = m_Settings.ProxyPassword
         End If
         oHH.Timeout = 5
-        sResult = ""
         sResult = oHH.GetUrl(sURL)
         If oHH.IsError Then
             m_HHErr = True
