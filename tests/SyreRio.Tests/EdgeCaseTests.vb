@@ -2,9 +2,9 @@ Imports System.Net
 Imports System.Threading
 
 ''' <summary>
-''' The rules, branches and error paths that the jobs rest on.
+''' The branches and error paths that the features rest on.
 ''' </summary>
-Public Class RuleTests
+Public Class EdgeCaseTests
     Inherits Sandbox
 
     Private Const HomeHost As String = "home.demo.syrerio.org"

@@ -3,10 +3,10 @@ Imports System.Net.NetworkInformation
 Imports System.Net.Sockets
 
 ''' <summary>
-''' One test for each job of the program, through its own classes as MainFrame and
+''' One test for each thing the program does, through its own classes as MainFrame and
 ''' SyreRioManager join them, against the provider's stand-in.
 ''' </summary>
-Public Class JobTests
+Public Class FeatureTests
     Inherits Sandbox
 
     Private Shared ReadOnly DemoHosts As String() = {"home.demo.syrerio.org", "office.demo.statdns.org", "shop.demo-custom.net"}
