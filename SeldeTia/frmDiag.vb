@@ -5,9 +5,8 @@ Public Class frmDiag
 
     Private m_MF As MainFrame
 
-    ' The report's words for each service, host status and kind of log entry.
+    ' The report's words for each service and kind of log entry; a host status is shown by its name.
     Private Shared ReadOnly SystemNames() As String = {"Dynamic DNS", "Static DNS", "Custom DNS"}
-    Private Shared ReadOnly StatusNames() As String = {"OK", "Warning", "Error"}
     Private Shared ReadOnly EntryNames() As String = {"Info", "Verbose", "Warning", "Error"}
 
     Public Sub New(ByVal mf As MainFrame)
@@ -45,7 +44,7 @@ Public Class frmDiag
         sb.AppendLine()
         sb.AppendLine("Hosts:")
         For Each hi As HostInfo In mgr.Settings.Hosts
-            sb.AppendLine("  " & hi.Hostname & " (" & SystemNames(hi.System) & "): " & StatusNames(hi.Status) & _
+            sb.AppendLine("  " & hi.Hostname & " (" & SystemNames(hi.System) & "): " & hi.Status.ToString & _
                           IIf(hi.StatusMsg.Length > 0, " - " & hi.StatusMsg, "").ToString & _
                           ", update " & IIf(hi.UpdateEnabled, "on", "off").ToString & _
                           ", last posted " & hi.LastPostedIP & " at " & hi.LastPostedDT.ToString)
