@@ -83,6 +83,8 @@ Public Class MainFrame
         m_HomeCtl.picStatus.Image = My.Resources.check32
         m_HomeCtl.txtStatus.Text = ""
 
+        ' The manager has just loaded the file as it stands: tmrUI reloads only a later write.
+        HasFileChanged()
         If (m_Mgr.Settings.UpdateEnabled) Then
             StartServer()
         Else

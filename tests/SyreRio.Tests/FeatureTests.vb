@@ -40,6 +40,19 @@ Public Class FeatureTests
                  WriteSettings(hosts:=DemoHostInfos())
 
                  Dim mf As MainFrame = Track(New MainFrame(True))
+                 ' The window's timer first ticks while the update that Init's check asks for is
+                 ' between its hosts: the update waits for the tick, and the timer starts once it
+                 ' waits.
+                 Dim tmr As Windows.Forms.Timer = CType(Member(mf, "tmrUI"), Windows.Forms.Timer)
+                 tmr.Enabled = False
+                 Dim updating As New Threading.ManualResetEvent(False)
+                 Dim ticked As New Threading.ManualResetEvent(False)
+                 AddHandler tmr.Tick, Sub() ticked.Set()
+                 AddHandler mf.Manager.LogEvent, Sub(eType, sMsg)
+                                                     If sMsg.StartsWith("Updating: ") Then updating.Set() : ticked.WaitOne()
+                                                 End Sub
+                 Assert.True(WaitFor(Function() updating.WaitOne(0)))
+                 tmr.Enabled = True
 
                  Assert.True(CType(Member(mf, "niMain"), NotifyIcon).Visible)
                  Assert.True(WaitFor(Function() SavedSettings().LastUpdatedIP = "127.0.0.1"))
